@@ -176,11 +176,11 @@ Partial Public Class Form2
                 PictureBoxImageInput.Image = Image.FromStream(ms)
                 PictureBoxImageInput.SizeMode = PictureBoxSizeMode.Zoom
 
-                LabelFullName.Text = DT.Rows(0).Item("full_name")
-                LabelCompanyRole.Text = DT.Rows(0).Item("company_role")
-                LabelScheduleTime.Text = DT.Rows(0).Item("schedule_time")
-                LabelScheduleDay.Text = DT.Rows(0).Item("schedule_day")
-                LabelRoom.Text = DT.Rows(0).Item("room")
+                TextBoxFullName.Text = DT.Rows(0).Item("full_name")
+                TextBoxCompanyRole.Text = DT.Rows(0).Item("company_role")
+                ComboBoxScheduleTime.Text = DT.Rows(0).Item("schedule_time")
+                ComboBoxScheduleDay.Text = DT.Rows(0).Item("schedule_day")
+                TextBoxRoom.Text = DT.Rows(0).Item("room")
 
                 ' This marks the loaded record as an existing one to edit rather than a new one.
                 StatusInput = "Update"
