@@ -85,6 +85,7 @@ Partial Public Class Form2
             Connection.Open()
         Catch myerror As Exception
             MessageBox.Show("Connection Failed!" + vbCrLf + "Please check that the server is ready!", "Error Message", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            LoadImagesStr = False
             Return
         End Try
 
@@ -120,7 +121,7 @@ Partial Public Class Form2
                 If Data > 0 Then
                     Dim bytes As Byte() = DT.Rows(0)("image")
                     Dim stream As MemoryStream = New MemoryStream(bytes)
-                    PictureBoxImagePreview.Image = Image.FromStream(stream)
+                    PictureBoxImagePreview.Image = New Bitmap(Image.FromStream(stream))
                     PictureBoxImagePreview.SizeMode = PictureBoxSizeMode.Zoom
                     stream.Close()
                 End If
@@ -128,6 +129,7 @@ Partial Public Class Form2
             End If
         Catch ex As Exception
             MsgBox("Failed to load Database!" & vbCr & ex.Message, MsgBoxStyle.Critical, "Error Message")
+            LoadImagesStr = False
             Connection.Close()
             Return
         End Try
@@ -160,7 +162,7 @@ Partial Public Class Form2
                 'BLOB Image
                 Dim bytes As Byte() = DT.Rows(0)("image")
                 Dim stream As MemoryStream = New MemoryStream(bytes)
-                PictureBoxUserImage.Image = Image.FromStream(stream)
+                PictureBoxUserImage.Image = New Bitmap(Image.FromStream(stream))
                 stream.Close()
                 ' The label is rewritten with the same "ID : " prefix that the Substring call
                 ' above strips.
@@ -184,7 +186,8 @@ Partial Public Class Form2
 
     Private Sub ClearInputUpdateData()
         TextBoxFullName.Text = ""
-        ' Placeholder shown in place of an id; the save sends this label's text as the id.
+        ' Placeholder shown in place of an id; the save refuses it and otherwise sends this label's
+        ' text as the id.
         LabelGetID.Text = "________"
         TextBoxCompanyRole.Text = ""
         ComboBoxScheduleTime.Text = ""
@@ -221,10 +224,10 @@ Partial Public Class Form2
         ' which branch runs.
         If ButtonConnect.Text = "Connect" Then
             SerialPort1.BaudRate = CInt(ComboBoxBaudRate.SelectedItem)
-            ' The port name comes from the list filled by ButtonScanPort, so a scan is needed
-            ' before connecting.
-            SerialPort1.PortName = ComboBoxSerialPort.SelectedItem
             Try
+                ' The port name comes from the list filled by ButtonScanPort; with no port chosen
+                ' the assignment throws and the catch reports it.
+                SerialPort1.PortName = ComboBoxSerialPort.SelectedItem
                 SerialPort1.Open()
                 ' The timer is started only after Open succeeds; its Enabled state is what
                 ' ButtonUserData and ButtonScan test to decide whether a reader is connected.
@@ -257,15 +260,16 @@ Partial Public Class Form2
         PictureBoxUserImage.Image = Nothing
     End Sub
 
-    ' Function to check if a schedule already exists
-    Private Function ScheduleExists(time As String, day As String) As Boolean
-        Dim query As String = "SELECT * FROM user_data_tbl WHERE schedule_time = @schedule_time AND schedule_day = @schedule_day"
+    ' Function to check if a schedule already exists for a record other than the given id
+    Private Function ScheduleExists(time As String, day As String, id As String) As Boolean
+        Dim query As String = "SELECT * FROM user_data_tbl WHERE schedule_time = @schedule_time AND schedule_day = @schedule_day AND id <> @id"
 
         Try
             Connection.Open()
             Using cmd As New MySqlCommand(query, Connection)
                 cmd.Parameters.AddWithValue("@schedule_time", time)
                 cmd.Parameters.AddWithValue("@schedule_day", day)
+                cmd.Parameters.AddWithValue("@id", id)
                 ' The reader is closed before the connection is closed in Finally.
                 Dim reader As MySqlDataReader = cmd.ExecuteReader()
                 ' If the reader has rows, the schedule exists
@@ -288,12 +292,11 @@ Partial Public Class Form2
     Private Sub ButtonSave_Click(sender As Object, e As EventArgs) Handles ButtonSave.Click
         Dim MS As New MemoryStream()
         Dim IMG_Data() As Byte
-        ' Both combo boxes need a selected item here; the saved values below come from their Text
-        ' instead.
-        Dim selectedTime As String = ComboBoxScheduleTime.SelectedItem.ToString()
-        Dim selectedDay As String = ComboBoxScheduleDay.SelectedItem.ToString()
-        ' Check if the selected schedule already exists
-        If ScheduleExists(selectedTime, selectedDay) = True Then
+        ' The schedule is checked from the combo boxes' Text, the same values that are saved below.
+        Dim selectedTime As String = ComboBoxScheduleTime.Text
+        Dim selectedDay As String = ComboBoxScheduleDay.Text
+        ' Check if the selected schedule already belongs to another record
+        If ScheduleExists(selectedTime, selectedDay, LabelGetID.Text) = True Then
             MessageBox.Show("This schedule is already taken. Please select another one.", "Schedule Conflict", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
             If TextBoxFullName.Text = "" Then
@@ -304,6 +307,8 @@ Partial Public Class Form2
                 Else
                     If TextBoxRoom.Text = "" Then
                         MessageBox.Show("Room cannot be empty!", "Error Message", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    ElseIf LabelGetID.Text = "________" Then
+                        MessageBox.Show("The ID has not been scanned!", "Error Message", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Else
                         ' "Save" means insert a new record; any other value takes the update path
                         ' and is reset to "Save" once the update completes.
@@ -314,7 +319,7 @@ Partial Public Class Form2
                                 ' The picture box contents are re-encoded as JPEG rather than the
                                 ' chosen file's bytes being stored.
                                 PictureBoxImageInput.Image.Save(MS, Drawing.Imaging.ImageFormat.Jpeg)
-                                IMG_Data = MS.GetBuffer()
+                                IMG_Data = MS.ToArray()
                             Else
                                 MessageBox.Show("The image has not been selected!", "Error Message", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Return
@@ -331,8 +336,8 @@ Partial Public Class Form2
                                 With MySQLCMD
                                     .CommandText = "INSERT INTO user_data_tbl (id, full_name, company_role, schedule_time, schedule_day, room, image) VALUES (@id, @full_name, @company_role, @schedule_time, @schedule_day, @room, @image)"
                                     .Connection = Connection
-                                    ' The id is taken from LabelGetID, which ClearInputUpdateData
-                                    ' resets to its underscore placeholder.
+                                    ' The id is taken from LabelGetID; its underscore placeholder,
+                                    ' set by ClearInputUpdateData, is refused above.
                                     .Parameters.AddWithValue("@id", LabelGetID.Text)
                                     .Parameters.AddWithValue("@full_name", TextBoxFullName.Text)
                                     .Parameters.AddWithValue("@company_role", TextBoxCompanyRole.Text)
@@ -354,7 +359,7 @@ Partial Public Class Form2
                         Else
                             If IMG_FileNameInput <> "" Then
                                 PictureBoxImageInput.Image.Save(MS, Drawing.Imaging.ImageFormat.Jpeg)
-                                IMG_Data = MS.GetBuffer()
+                                IMG_Data = MS.ToArray()
                                 Try
                                     Connection.Open()
                                 Catch myerror As Exception
@@ -536,7 +541,7 @@ Partial Public Class Form2
                         If e.RowIndex >= 0 Then
                             Dim SelectedRowIndex As Integer = .CurrentRow.Index
                             ' The flag switches ShowData to its image branch; ShowData resets it
-                            ' to False on success so the next call reloads the grid.
+                            ' to False so the next call reloads the grid.
                             LoadImagesStr = True
                             IDRam = .Rows(SelectedRowIndex).Cells("id").Value.ToString
                             Me.ShowData()

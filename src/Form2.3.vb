@@ -202,7 +202,7 @@ Partial Public Class Form2
         LabelID.Text = "ID : " + StrSerialIn
 
         If LabelID.Text = "ID : ________" Then
-            ViewData()
+            Exit Sub
         Else
             ShowDataUser()
         End If

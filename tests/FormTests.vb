@@ -61,14 +61,18 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub SaveRefusesTakenScheduleAndMissingPhoto()
+    Public Sub SaveRefusesEmptyInputTakenScheduleMissingIdAndPhoto()
         AddPerson("T1", "Alice", "08:00 - 10:00", "Monday")
         Form.ButtonRegistration.PerformClick()
-        Form.LabelGetID.Text = "T2"
+        Assert.Equal({"Full Name cannot be empty!"}, Answer(Sub() Form.ButtonSave.PerformClick()))
+
         Fill(Form, "Bob", "Engineer", "08:00 - 10:00", "Monday", "R2")
         Assert.Equal({"This schedule is already taken. Please select another one."}, Answer(Sub() Form.ButtonSave.PerformClick()))
 
         Form.ComboBoxScheduleDay.SelectedItem = "Tuesday"
+        Assert.Equal({"The ID has not been scanned!"}, Answer(Sub() Form.ButtonSave.PerformClick()))
+
+        Form.LabelGetID.Text = "T2"
         Assert.Equal({"The image has not been selected!"}, Answer(Sub() Form.ButtonSave.PerformClick()))
         Assert.Equal(1, Sql("SELECT id FROM user_data_tbl").Rows.Count)
     End Sub

@@ -26,7 +26,8 @@ Public Class ReaderTests
     End Sub
 
     <Fact>
-    Public Sub ConnectRefusesPortThatCannotOpen()
+    Public Sub ConnectRefusesNoPortAndPortThatCannotOpen()
+        Assert.StartsWith("Failed to Connect!", Assert.Single(Answer(Sub() Form.ButtonConnect.PerformClick())))
         Form.ComboBoxSerialPort.Items.Add("/dev/ttyUSB-missing")
         Form.ComboBoxSerialPort.SelectedIndex = 0
         Dim texts = Answer(Sub() Form.ButtonConnect.PerformClick())
@@ -60,10 +61,9 @@ Public Class ReaderTests
         Assert.Equal({"Alice", "Engineer", "08:00 - 10:00", "Monday", "R1"}, {Form.TextBoxFullName.Text, Form.TextBoxCompanyRole.Text, Form.ComboBoxScheduleTime.Text, Form.ComboBoxScheduleDay.Text, Form.TextBoxRoom.Text})
 
         Form.TextBoxCompanyRole.Text = "Manager"
-        Form.ComboBoxScheduleDay.SelectedItem = "Friday"
         Assert.Equal({"Data Updated Successfully"}, Answer(Sub() Form.ButtonSave.PerformClick()))
         Dim row = Sql("SELECT company_role, schedule_day, LENGTH(image) AS photo FROM user_data_tbl WHERE id = 'TAG7'").Rows(0)
-        Assert.Equal({"Manager", "Friday"}, {row("company_role"), row("schedule_day")})
+        Assert.Equal({"Manager", "Monday"}, {row("company_role"), row("schedule_day")})
         Assert.True(CLng(row("photo")) > 0)
     End Sub
 
@@ -79,6 +79,10 @@ Public Class ReaderTests
         Assert.NotNull(Form.PictureBoxUserImage.Image)
 
         Form.ButtonClear.PerformClick()
+        Tap("________")
+        Pump(Function() False, 3)
+        Assert.Equal({"ID : ________", "Loading..."}, {Form.LabelID.Text, Form.LabelFullName.Text})
+        Assert.True(Form.SerialPort1.IsOpen)
         Tap("NOPE")
         Dim texts = Answer(Sub() Pump(Function() Form.LabelID.Text = "ID : NOPE" AndAlso Application.OpenForms.Count = 1))
         Assert.StartsWith("ID Not Found!", Assert.Single(texts))
