@@ -85,7 +85,6 @@ Partial Public Class Form2
             Connection.Open()
         Catch myerror As Exception
             MessageBox.Show("Connection Failed!" + vbCrLf + "Please check that the server is ready!", "Error Message", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            LoadImagesStr = False
             Return
         End Try
 
@@ -129,7 +128,6 @@ Partial Public Class Form2
             End If
         Catch ex As Exception
             MsgBox("Failed to load Database!" & vbCr & ex.Message, MsgBoxStyle.Critical, "Error Message")
-            LoadImagesStr = False
             Connection.Close()
             Return
         End Try
@@ -540,11 +538,13 @@ Partial Public Class Form2
                         ' swallowed by the empty catch below without a message.
                         If e.RowIndex >= 0 Then
                             Dim SelectedRowIndex As Integer = .CurrentRow.Index
-                            ' The flag switches ShowData to its image branch; ShowData resets it
-                            ' to False so the next call reloads the grid.
+                            ' The flag switches ShowData to its image branch; it is reset to False
+                            ' after the call, whether or not the image loaded, so the next call
+                            ' reloads the grid.
                             LoadImagesStr = True
                             IDRam = .Rows(SelectedRowIndex).Cells("id").Value.ToString
                             Me.ShowData()
+                            LoadImagesStr = False
                         End If
                     End With
                 End If
