@@ -79,7 +79,7 @@ Partial Public Class Form2
         PictureBoxImagePreview.Image = Nothing
     End Sub
 
-    Private Sub RefreshToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles RefreshToolStripMenuItem1.Click
+    Private Sub RefreshToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RefreshToolStripMenuItem.Click
         ShowData()
     End Sub
 

@@ -128,12 +128,8 @@ Partial Public Class Form2
     Friend WithEvents DeleteToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents SelectAllToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents ClearToolStripMenuItem As ToolStripMenuItem
-    ''' <summary>
-    ''' Despite the name, this field is typed as a ToolStripSeparator. Code that needs a menu entry
-    ''' must use RefreshToolStripMenuItem1, which is the ToolStripMenuItem.
-    ''' </summary>
-    Friend WithEvents RefreshToolStripMenuItem As ToolStripSeparator
-    Friend WithEvents RefreshToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+    Friend WithEvents RefreshToolStripMenuItem As ToolStripMenuItem
     ''' <summary>
     ''' OpenFileDialog.ShowDialog returns DialogResult.Cancel when the user closes it without
     ''' choosing. FileName holds a usable path only after DialogResult.OK.

@@ -128,7 +128,7 @@ Public Class FormTests
         Form.ButtonRegistration.PerformClick()
         Assert.Equal({"Cannot delete, table data is empty"}, Answer(Sub() Form.DeleteToolStripMenuItem.PerformClick()))
         AddPerson("T1", "Alice", "08:00 - 10:00", "Monday")
-        Form.RefreshToolStripMenuItem1.PerformClick()
+        Form.RefreshToolStripMenuItem.PerformClick()
         Assert.Equal({"Cannot delete, select the table data to be deleted"}, Answer(Sub() Form.DeleteToolStripMenuItem.PerformClick()))
         Assert.Equal(1, Form.DataGridView2.RowCount)
     End Sub
