@@ -462,7 +462,7 @@ Partial Public Class Form2
     ''' The two search check boxes are kept mutually exclusive with exactly one checked; setting the
     ''' other box raises its handler, which stops because CheckedChanged fires only on a change.
     ''' </summary>
-    Private Sub CheckBox2_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxByName.CheckedChanged
+    Private Sub CheckBoxByName_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxByName.CheckedChanged
         If CheckBoxByName.Checked = True Then
             CheckBoxByID.Checked = False
         End If
@@ -471,7 +471,7 @@ Partial Public Class Form2
         End If
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxByID.CheckedChanged
+    Private Sub CheckBoxByID_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxByID.CheckedChanged
         If CheckBoxByID.Checked = True Then
             CheckBoxByName.Checked = False
         End If
