@@ -134,7 +134,7 @@ Partial Class Form2
         Me.Label23 = New System.Windows.Forms.Label()
         Me.TextBoxRoom = New System.Windows.Forms.TextBox()
         Me.ButtonSave = New System.Windows.Forms.Button()
-        Me.Button9 = New System.Windows.Forms.Button()
+        Me.ButtonClearInput = New System.Windows.Forms.Button()
         Me.GroupBox7 = New System.Windows.Forms.GroupBox()
         Me.PictureBoxImageInput = New System.Windows.Forms.PictureBox()
         Me.GroupBox6 = New System.Windows.Forms.GroupBox()
@@ -365,7 +365,7 @@ Partial Class Form2
         '
         'PanelRegisterandEditUserData
         '
-        Me.PanelRegisterandEditUserData.Controls.AddRange(New System.Windows.Forms.Control() {Me.PanelReadingTag, Me.GroupBox8, Me.Label29, Me.TextBoxFullName, Me.Label28, Me.TextBoxCompanyRole, Me.Label24, Me.ComboBoxScheduleTime, Me.ComboBoxScheduleDay, Me.Label23, Me.TextBoxRoom, Me.ButtonSave, Me.Button9, Me.GroupBox7, Me.GroupBox6, Me.Label25, Me.TextBoxSearch, Me.CheckBoxByID, Me.CheckBoxByName, Me.DataGridView2})
+        Me.PanelRegisterandEditUserData.Controls.AddRange(New System.Windows.Forms.Control() {Me.PanelReadingTag, Me.GroupBox8, Me.Label29, Me.TextBoxFullName, Me.Label28, Me.TextBoxCompanyRole, Me.Label24, Me.ComboBoxScheduleTime, Me.ComboBoxScheduleDay, Me.Label23, Me.TextBoxRoom, Me.ButtonSave, Me.ButtonClearInput, Me.GroupBox7, Me.GroupBox6, Me.Label25, Me.TextBoxSearch, Me.CheckBoxByID, Me.CheckBoxByName, Me.DataGridView2})
         Me.PanelRegisterandEditUserData.Location = New System.Drawing.Point(190, 45)
         Me.PanelRegisterandEditUserData.Name = "PanelRegisterandEditUserData"
         Me.PanelRegisterandEditUserData.Size = New System.Drawing.Size(800, 545)
@@ -490,12 +490,12 @@ Partial Class Form2
         Me.ButtonSave.Size = New System.Drawing.Size(125, 30)
         Me.ButtonSave.Text = "Save"
         '
-        'Button9
+        'ButtonClearInput
         '
-        Me.Button9.Location = New System.Drawing.Point(275, 225)
-        Me.Button9.Name = "Button9"
-        Me.Button9.Size = New System.Drawing.Size(125, 30)
-        Me.Button9.Text = "Clear"
+        Me.ButtonClearInput.Location = New System.Drawing.Point(275, 225)
+        Me.ButtonClearInput.Name = "ButtonClearInput"
+        Me.ButtonClearInput.Size = New System.Drawing.Size(125, 30)
+        Me.ButtonClearInput.Text = "Clear"
         '
         'GroupBox7
         '

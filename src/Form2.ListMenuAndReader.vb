@@ -213,7 +213,7 @@ Partial Public Class Form2
         ButtonScan.Enabled = True
     End Sub
 
-    Private Sub Button9_Click(sender As Object, e As EventArgs) Handles Button9.Click
+    Private Sub ButtonClearInput_Click(sender As Object, e As EventArgs) Handles ButtonClearInput.Click
         ClearInputUpdateData()
     End Sub
 

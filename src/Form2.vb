@@ -65,7 +65,7 @@ Partial Public Class Form2
     Friend WithEvents Label26 As Label
     Friend WithEvents LabelGetID As Label
     Friend WithEvents ButtonScan As Button
-    Friend WithEvents Button9 As Button
+    Friend WithEvents ButtonClearInput As Button
     Friend WithEvents ButtonSave As Button
     Friend WithEvents Label28 As Label
     Friend WithEvents TextBoxCompanyRole As TextBox

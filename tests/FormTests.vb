@@ -83,7 +83,7 @@ Public Class FormTests
         Form.LabelGetID.Text = "T1"
         Fill(Form, "Alice", "Engineer", "08:00 - 10:00", "Monday", "R1")
         ChoosePhoto(Form)
-        Form.Button9.PerformClick()
+        Form.ButtonClearInput.PerformClick()
         Assert.Equal("________", Form.LabelGetID.Text)
         Assert.Equal({"", "", "", "", ""}, {Form.TextBoxFullName.Text, Form.TextBoxCompanyRole.Text, Form.ComboBoxScheduleTime.Text, Form.ComboBoxScheduleDay.Text, Form.TextBoxRoom.Text})
         Assert.Equal(16, Form.PictureBoxImageInput.Image.Width)
