@@ -147,11 +147,11 @@ Partial Public Class Form2
             MySQLDA = New MySqlDataAdapter(MySQLCMD.CommandText, Connection)
             MySQLDA.SelectCommand.Parameters.AddWithValue("@id", LabelGetID.Text)
             DT = New DataTable
-            Data = MySQLDA.Fill(DT)
+            RowCount = MySQLDA.Fill(DT)
 
             ' Fill returns the number of rows loaded, so any value above zero means the tag is
             ' registered; only the first row is shown.
-            If Data > 0 Then
+            If RowCount > 0 Then
                 Dim response As Integer
                 response = MsgBox("ID Registered!" & vbCr & "Do you want to edit the data?", vbOKCancel + vbQuestion, "Confirmation")
                 If response = vbCancel Then

@@ -15,7 +15,7 @@ Partial Public Class Form2
     Dim MySQLDA As New MySqlDataAdapter
     Dim DT As New DataTable
     Dim user_data_tbl As String = ""
-    Dim LoadImagesStr As Boolean = False
+    Dim LoadImages As Boolean = False
     Dim StatusInput As String = "Save"
     Dim GetID As Boolean = False
     Dim ViewUserData As Boolean = False
@@ -90,14 +90,14 @@ Partial Public Class Form2
 
         Try
             ' The same method serves two jobs: with the flag False it reloads the whole grid, with
-            ' it True it loads one image into the preview for IDRam.
-            If LoadImagesStr = False Then
+            ' it True it loads one image into the preview for SelectedID.
+            If LoadImages = False Then
                 MySQLCMD.CommandType = CommandType.Text
                 MySQLCMD.CommandText = "SELECT id, full_name, company_role, schedule_time, schedule_day, room FROM `user_data_tbl` ORDER by full_name"
                 MySQLDA = New MySqlDataAdapter(MySQLCMD.CommandText, Connection)
                 DT = New DataTable
-                Data = MySQLDA.Fill(DT)
-                If Data > 0 Then
+                RowCount = MySQLDA.Fill(DT)
+                If RowCount > 0 Then
                     ' Clearing the source first makes the grid drop the old binding before the new
                     ' table is bound.
                     DataGridView2.DataSource = Nothing
@@ -113,18 +113,18 @@ Partial Public Class Form2
                 MySQLCMD.CommandText = "SELECT image FROM user_data_tbl WHERE id LIKE @id"
                 MySQLCMD.Connection = Connection
                 MySQLCMD.Parameters.Clear()
-                MySQLCMD.Parameters.AddWithValue("@id", IDRam)
+                MySQLCMD.Parameters.AddWithValue("@id", SelectedID)
                 MySQLDA = New MySqlDataAdapter(MySQLCMD)
                 DT = New DataTable
-                Data = MySQLDA.Fill(DT)
-                If Data > 0 Then
+                RowCount = MySQLDA.Fill(DT)
+                If RowCount > 0 Then
                     Dim bytes As Byte() = DT.Rows(0)("image")
                     Dim stream As MemoryStream = New MemoryStream(bytes)
                     PictureBoxImagePreview.Image = New Bitmap(Image.FromStream(stream))
                     PictureBoxImagePreview.SizeMode = PictureBoxSizeMode.Zoom
                     stream.Close()
                 End If
-                LoadImagesStr = False
+                LoadImages = False
             End If
         Catch ex As Exception
             MsgBox("Failed to load Database!" & vbCr & ex.Message, MsgBoxStyle.Critical, "Error Message")
@@ -155,8 +155,8 @@ Partial Public Class Form2
             MySQLCMD.Parameters.AddWithValue("@id", LabelID.Text.Substring(5, LabelID.Text.Length - 5))
             MySQLDA = New MySqlDataAdapter(MySQLCMD)
             DT = New DataTable
-            Data = MySQLDA.Fill(DT)
-            If Data > 0 Then
+            RowCount = MySQLDA.Fill(DT)
+            If RowCount > 0 Then
                 'BLOB Image
                 Dim bytes As Byte() = DT.Rows(0)("image")
                 Dim stream As MemoryStream = New MemoryStream(bytes)
@@ -510,8 +510,8 @@ Partial Public Class Form2
             ' parameter is added even for the unfiltered query, which does not use it.
             MySQLDA.SelectCommand.Parameters.AddWithValue("@search", TextBoxSearch.Text & "%")
             DT = New DataTable
-            Data = MySQLDA.Fill(DT)
-            If Data > 0 Then
+            RowCount = MySQLDA.Fill(DT)
+            If RowCount > 0 Then
                 DataGridView2.DataSource = Nothing
                 DataGridView2.DataSource = DT
                 DataGridView2.DefaultCellStyle.ForeColor = Color.Black
@@ -541,10 +541,10 @@ Partial Public Class Form2
                             ' The flag switches ShowData to its image branch; it is reset to False
                             ' after the call, whether or not the image loaded, so the next call
                             ' reloads the grid.
-                            LoadImagesStr = True
-                            IDRam = .Rows(SelectedRowIndex).Cells("id").Value.ToString
+                            LoadImages = True
+                            SelectedID = .Rows(SelectedRowIndex).Cells("id").Value.ToString
                             Me.ShowData()
-                            LoadImagesStr = False
+                            LoadImages = False
                         End If
                     End With
                 End If

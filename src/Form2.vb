@@ -7,11 +7,8 @@ Partial Public Class Form2
     Inherits System.Windows.Forms.Form
 
     ' Deklarasi variabel data
-    ''' <summary>
-    ''' An Integer field starts at 0 until something assigns it.
-    ''' </summary>
-    Dim Data As Integer
-    Dim IDRam As String
+    Dim RowCount As Integer
+    Dim SelectedID As String
     Dim IMG_FileNameInput As String
     Dim SqlCmdSearchstr As String
 
