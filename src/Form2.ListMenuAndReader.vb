@@ -4,8 +4,6 @@ Imports MySql.Data.MySqlClient
 Partial Public Class Form2
     Inherits System.Windows.Forms.Form
 
-    'Required by the Windows Form Designer
-
     Private Sub DeleteToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DeleteToolStripMenuItem.Click
         If DataGridView2.RowCount = 0 Then
             MsgBox("Cannot delete, table data is empty", vbCritical, "Error Message")

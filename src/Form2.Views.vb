@@ -38,8 +38,6 @@ Partial Public Class Form2
             ' Clears any text already read from the serial port before switching views.
             StrSerialIn = ""
             ViewUserData = True
-            'Panel 
-            PictureBoxSelect.Top = ButtonUserData.Top
             'Panel
             PictureBoxSelect.Top = ButtonUserData.Top
             PanelRegisterandEditUserData.Visible = False
@@ -197,17 +195,13 @@ Partial Public Class Form2
 
     Private Sub ButtonScanPort_Click(sender As Object, e As EventArgs) Handles ButtonScanPort.Click
         Dim scan As Array
-        Dim stringcount As Integer
         ComboBoxSerialPort.Items.Clear()
         scan = System.IO.Ports.SerialPort.GetPortNames
         ComboBoxSerialPort.Items.AddRange(scan)
-        stringcount = ComboBoxSerialPort.Items.Count
-        ' Subtracting the count from itself always gives 0, so the first port is selected; with no
-        ' ports, index 0 throws and the catch reports it.
-        stringcount -= stringcount
 
         Try
-            ComboBoxSerialPort.SelectedIndex = stringcount
+            ' The first port is selected; with no ports, index 0 throws and the catch reports it.
+            ComboBoxSerialPort.SelectedIndex = 0
         Catch myerror As Exception
             MsgBox("COM Port Not Detected", MsgBoxStyle.Critical, "Error Message")
             ComboBoxSerialPort.Text = ""
