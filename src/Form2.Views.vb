@@ -550,7 +550,7 @@ Partial Public Class Form2
     Private Function AllCellsSelected(dgv As DataGridView) As Boolean
         ' Every visible cell counts, so 4 rows with 6 visible columns means 24 selected cells;
         ' only then are clicks treated as a whole-grid selection and ignored.
-        Return DataGridView2.SelectedCells.Count = (DataGridView2.RowCount * DataGridView2.Columns.GetColumnCount(DataGridViewElementStates.Visible))
+        Return dgv.SelectedCells.Count = (dgv.RowCount * dgv.Columns.GetColumnCount(DataGridViewElementStates.Visible))
     End Function
 
     Private Sub TimerTimeDate_Tick(sender As Object, e As EventArgs) Handles TimerTimeDate.Tick
