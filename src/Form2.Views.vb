@@ -122,7 +122,6 @@ Partial Public Class Form2
                     PictureBoxImagePreview.SizeMode = PictureBoxSizeMode.Zoom
                     stream.Close()
                 End If
-                LoadImages = False
             End If
         Catch ex As Exception
             MsgBox("Failed to load Database!" & vbCr & ex.Message, MsgBoxStyle.Critical, "Error Message")
